@@ -36,6 +36,7 @@ Public Class Form1
         End If
 
         'populate checkbox list with column names
+        CheckedListBox1.Items.Clear()
         For Each col As DataColumn In dsInput.Tables(0).Columns
             If col.ColumnName <> "Contact" Then
                 CheckedListBox1.Items.Add(col.ColumnName)
@@ -60,7 +61,7 @@ Public Class Form1
                 Return False
             End If
 
-            con = New OleDbConnection(String.Format("provider=Microsoft.Jet.OLEDB.4.0; data source={0}; Extended Properties=""Excel 8.0;IMEX+1;""", filename))
+            con = New OleDbConnection(String.Format("provider=Microsoft.Jet.OLEDB.4.0; data source={0}; Extended Properties=""Excel 8.0;IMEX=1;""", filename))
 
             Dim ps As String = String.Format("select * from [{0}$]", WorksheetName)
 
@@ -69,7 +70,7 @@ Public Class Form1
 
         Catch ex As Exception
             MessageBox.Show("Error opening spreadsheet - Check the WorkSheet name")
-            con.Close()
+            If Not con Is Nothing Then con.Close()
             Return False
         End Try
 
@@ -95,6 +96,11 @@ Public Class Form1
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim whereFld As String = ""
         Dim str As String = "Update Contacts Set [{0}] = '{1}' Where [{2}] = '{3}'"
+
+        If dsInput Is Nothing OrElse dsInput.Tables.Count = 0 Then
+            MessageBox.Show("Please Browse for a spreadsheet first")
+            Exit Sub
+        End If
 
         If RadioButton1.Checked Then
             If Not dsInput.Tables(0).Columns.Contains("ContactId") Then
@@ -126,7 +132,7 @@ Public Class Form1
 
         Dim NameRow As DataRow
 
-        If Not (dsInput.Tables(0).Columns.Contains("DisplayName")) Then
+        If whereFld = "DisplayName" AndAlso Not (dsInput.Tables(0).Columns.Contains("DisplayName")) Then
             If dsInput.Tables(0).Columns.Contains("FirstName") And dsInput.Tables(0).Columns.Contains("LastName") Then
                 dsInput.Tables(0).Columns.Add("DisplayName")
                 For Each NameRow In dsInput.Tables(0).Rows

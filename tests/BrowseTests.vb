@@ -7,6 +7,9 @@ Public Class BrowseTests
             Assert.Equal("Contacts.xls", user.Form.TextBox1.Text)
             Assert.Equal({"FirstName", "LastName", "Email", "DisplayName"}, user.Fields)
             Assert.Empty(user.Messages)
+            user.Sheet = "Sheet2"
+            user.Form.Button1.PerformClick()
+            Assert.Equal({"ContactId", "Email"}, user.Fields)
         End Using
     End Sub
 

@@ -62,6 +62,23 @@ Public Class RunTests
     End Sub
 
     <Fact>
+    Public Sub RunByContactIdNeedsNoNames()
+        Using user As New DialogAnswers With {.Sheet = "Sheet2"}
+            user.Form.RadioButton1.Checked = True
+            Assert.Equal("Completed 1 updated", Run(user, "Email"))
+        End Using
+        Assert.Equal({"ann@old.example", "bob@old.example", "cy@new.example"}, Emails())
+    End Sub
+
+    <Fact>
+    Public Sub RunBeforeBrowseAsksForSpreadsheet()
+        Using user As New DialogAnswers
+            user.Form.Button2.PerformClick()
+            Assert.Equal("Please Browse for a spreadsheet first", user.Messages.Single())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NoCheckedFieldAsksForOne()
         Using user As New DialogAnswers
             Assert.Equal("Please select one or more Contact record fields to update", Run(user))
